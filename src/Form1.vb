@@ -76,15 +76,15 @@ Public Class Form1
         Dim sExt As String
         sExt = IO.Path.GetExtension(fn)
 
-        Dim sDir As String
+        Dim sPath As String
         Dim sName As String
 
-        sDir = IO.Path.GetDirectoryName(fn) + "\2016\"
+        sPath = IO.Path.GetDirectoryName(fn) + "\2016\"
         sName = IO.Path.GetFileNameWithoutExtension(fn)
 
-        sDir = sDir & sName & sExt
-        If System.IO.File.Exists(sDir) = True Then
-            Return sDir
+        sPath = sPath & sName & sExt
+        If System.IO.File.Exists(sPath) = True Then
+            Return sPath
         End If
 
         Return ""
